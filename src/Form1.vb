@@ -796,7 +796,7 @@ NEXT_ONE_IS:
             '選択されている場所の前に追加、選択
             ListBox1.Items.Insert(ListBox1.SelectedIndex - 1, ListBox1.Text)
 
-            ListBox1.Items.RemoveAt(ListBox1.SelectedIndex)
+            ListBox1.Items.RemoveAt(i + 1)
             '選択を起こす
             ListBox1.SetSelected(i - 1, True)
             NowEditing()
