@@ -1,0 +1,31 @@
+''' <summary>
+''' The child process for the jobs that end the process (End): the program's Form1 starts with the
+''' first argument as its list file, then the job named by the second argument runs. Exit code 3
+''' means the job did not end the process.
+''' </summary>
+Friend Module Child
+
+    Sub Main(args As String())
+        UiOperator.Run(
+            Sub(op, form)
+                Select Case args(1)
+                    Case "start"
+                        Console.OutputEncoding = New Text.UTF8Encoding(False)
+                        Console.WriteLine(form.Text)
+                        For Each item In form.ListBox1.Items
+                            Console.WriteLine(item)
+                        Next
+                        Environment.Exit(0)
+                    Case "close-no"
+                        form.ListBox1.SelectedIndex = 0
+                        form.Button2.PerformClick()
+                        op.Answer("No")
+                        form.Close()
+                    Case "exit"
+                        form.終了XToolStripMenuItem.PerformClick()
+                End Select
+            End Sub)
+        Environment.Exit(3)
+    End Sub
+
+End Module
