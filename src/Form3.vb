@@ -22,8 +22,14 @@ Public Class Form3
         End If
         Timer1.Enabled = True
 
+        ' プレイヤーが閉じたらこのウィンドウも閉じる
+        AddHandler player.FormClosed, AddressOf ClosedForm2
         player.movie_playing = Form1.selectedindex
         movie_change()
+    End Sub
+
+    Private Sub ClosedForm2(sender As Object, e As FormClosedEventArgs)
+        Me.Close()
     End Sub
 
     ' 再生する項目を表示し、プレイヤーに渡す
@@ -74,6 +80,12 @@ Public Class Form3
         If Form1.monitering Then
             Dim shot As New Bitmap(player.Width, player.Height)
             player.DrawToBitmap(shot, New Rectangle(0, 0, shot.Width, shot.Height))
+            ' 子コントロール（画像と動画）は個別に写す（Mono の DrawToBitmap は子を描かない）
+            For Each c As Control In player.Controls
+                If c.Visible Then
+                    c.DrawToBitmap(shot, c.Bounds)
+                End If
+            Next
             Dim old As Image = PictureBox1.Image
             PictureBox1.Image = shot
             If old IsNot Nothing Then
