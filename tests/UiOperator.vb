@@ -17,6 +17,7 @@ Friend Class UiOperator
     Private ReadOnly steps As New Queue(Of Func(Of Boolean))
     Private WithEvents timer As New System.Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
     Private failure As Exception
+    Private stepSince As DateTime
 
     Public Shared Sub Run(test As Action(Of UiOperator, BelsaRio.Form1))
         Dim op As UiOperator = Nothing
@@ -50,6 +51,7 @@ Friend Class UiOperator
 
     ''' <summary>Queues a step for the timer; it is tried each tick until it returns True.</summary>
     Public Sub Later(stepDone As Func(Of Boolean))
+        If steps.Count = 0 Then stepSince = DateTime.Now
         steps.Enqueue(stepDone)
     End Sub
 
@@ -108,7 +110,13 @@ Friend Class UiOperator
                         Return
                 End Select
             Next
-            If steps.Count > 0 AndAlso steps.Peek()() Then steps.Dequeue()
+            If steps.Count = 0 Then
+            ElseIf steps.Peek()() Then
+                steps.Dequeue()
+                stepSince = DateTime.Now
+            ElseIf DateTime.Now > stepSince.AddSeconds(10) Then
+                Throw New TimeoutException("a step did not get done")
+            End If
         Catch ex As Exception
             ' A failed step ends the test: its windows other than the control panel close.
             failure = ex
