@@ -76,6 +76,57 @@ Public Class PlayerTests
     End Sub
 
     <Fact>
+    Public Sub PlayResumesThePausedPlayer()
+        UiOperator.Run(
+            Sub(op, form)
+                form.ListBox1.Items.Add(Wave(UiOperator.NewFolder(), "a", 30))
+                Dim paused As Double
+                op.Later(Showing("1 / 1", Sub()
+                                              Player().wmp.Ctlcontrols.pause()
+                                              paused = Player().wmp.Ctlcontrols.currentPosition
+                                              Threading.Thread.Sleep(300)
+                                              Assert.Equal(paused, Player().wmp.Ctlcontrols.currentPosition)
+                                              Control().Button3.PerformClick()
+                                          End Sub))
+                op.Later(Function() Player().wmp.Ctlcontrols.currentPosition > paused + 0.2)
+                op.Later(Showing("1 / 1", Sub() Control().Button4.PerformClick()))
+                form.Button6.PerformClick()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RecalculationShowsForm4UnderTheControlWindowThenReadsTheMonitors()
+        UiOperator.Run(
+            Sub(op, form)
+                form.ListBox1.Items.Add(Picture(UiOperator.NewFolder(), Color.Red))
+                Dim done As Boolean
+                ' Clicked outside the timer's tick, so that the timer answers the recovery's message boxes.
+                op.Later(Showing("1 / 1", Sub() Control().BeginInvoke(
+                    Sub()
+                        Try
+                            Control().Button5.PerformClick()
+                        Catch ex As EntryPointNotFoundException
+                            ' The recovery ends with user32's MoveWindow, which needs Windows.
+                        End Try
+                        done = True
+                    End Sub)))
+                op.Later(Function()
+                             If Not done Then Return False
+                             Dim notice = UiOperator.OpenForm(Of Form4)()
+                             Assert.Equal(New Point(Control().Left + 300, Control().Bottom + 10), notice.Location)
+                             Assert.Equal(800, Player().sub_x)
+                             Assert.Equal({"「拡張」をクリックしてください。", "解像度の再計算を行います。"}, op.Messages.Take(2))
+                             Assert.StartsWith("メイン：1280×800", op.Messages(2))
+                             notice.Button1.PerformClick()
+                             Control().Button4.PerformClick()
+                             Return True
+                         End Function)
+                form.Button6.PerformClick()
+                Assert.Null(UiOperator.OpenForm(Of Form4)())
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PlayStartsAtTheSelectionWithThatOption()
         UiOperator.Run(
             Sub(op, form)

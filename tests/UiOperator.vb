@@ -36,6 +36,7 @@ Friend Class UiOperator
                     form.Dispose()
                 End Try
             End Sub)
+        thread.IsBackground = True
         thread.SetApartmentState(ApartmentState.STA)
         thread.Start()
         If Not thread.Join(30000) Then Throw New TimeoutException("the test's UI thread did not end")
