@@ -14,6 +14,16 @@ Public Class ControlPanelTests
         Return list
     End Function
 
+    ' Opens a new list of one entry with the Open menu, then adds a second entry.
+    Private Shared Function OpenAndChange(op As UiOperator, form As BelsaRio.Form1) As String
+        Dim list = NewList("C:\a.mp4")
+        op.Answer(list)
+        form.開くToolStripMenuItem.PerformClick()
+        form.ListBox1.Items.Add("C:\b.mp4")
+        form.NowEditing()
+        Return list
+    End Function
+
     ' Raises the control's DragDrop event as a drop of these files at that screen point.
     Private Shared Sub Drop(target As Control, files As String(), at As Drawing.Point)
         Dim e As New DragEventArgs(New DataObject(DataFormats.FileDrop, files), 0, at.X, at.Y, DragDropEffects.Copy, DragDropEffects.Copy)
@@ -170,11 +180,7 @@ Public Class ControlPanelTests
     Public Sub SaveOverwritesTheOpenListAndAsksANameForANewOne()
         UiOperator.Run(
             Sub(op, form)
-                Dim list = NewList("C:\a.mp4")
-                op.Answer(list)
-                form.開くToolStripMenuItem.PerformClick()
-                form.ListBox1.Items.Add("C:\b.mp4")
-                form.NowEditing()
+                Dim list = OpenAndChange(op, form)
                 form.ToolStripMenuItem2.PerformClick()
                 Assert.Equal({"C:\a.mp4", "C:\b.mp4"}, File.ReadAllLines(list, Text.Encoding.Default))
                 Assert.Equal(list & TITLE, form.Text)
@@ -209,11 +215,7 @@ Public Class ControlPanelTests
     Public Sub ClosingWithChangesAsksCancelStaysAndYesSaves()
         UiOperator.Run(
             Sub(op, form)
-                Dim list = NewList("C:\a.mp4")
-                op.Answer(list)
-                form.開くToolStripMenuItem.PerformClick()
-                form.ListBox1.Items.Add("C:\b.mp4")
-                form.NowEditing()
+                Dim list = OpenAndChange(op, form)
                 op.Answer("Cancel")
                 form.Close()
                 Assert.True(form.Visible)
