@@ -43,7 +43,7 @@ Friend Class UiOperator
         If op.failure IsNot Nothing Then Throw New Exception(op.failure.Message, op.failure)
     End Sub
 
-    ''' <summary>Queues replies: a message box's button text, or a file dialog's path (Nothing cancels it).</summary>
+    ''' <summary>Queues replies: a message box's button text, or a file dialog's path.</summary>
     Public Sub Answer(ParamArray texts As String())
         For Each reply In texts
             replies.Enqueue(reply)
@@ -54,16 +54,6 @@ Friend Class UiOperator
     Public Sub Later(stepDone As Func(Of Boolean))
         If steps.Count = 0 Then stepSince = DateTime.Now
         steps.Enqueue(stepDone)
-    End Sub
-
-    ''' <summary>Lets the UI thread work until the condition holds, at most ten seconds.</summary>
-    Public Sub WaitFor(condition As Func(Of Boolean))
-        Dim until = DateTime.Now.AddSeconds(10)
-        While Not condition()
-            If DateTime.Now > until Then Throw New TimeoutException("the program did not get there")
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
     End Sub
 
     ''' <summary>A new empty folder for a test's files.</summary>
@@ -94,25 +84,17 @@ Friend Class UiOperator
                         Messages.Add(CStr(form.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(form)))
                         Dim reply As String = If(replies.Count > 0, replies.Dequeue(), "OK")
                         Dim buttons = AllControls(form).OfType(Of Button)()
-                        If buttons.Any(Function(b) b.Text = reply) Then
-                            buttons.First(Function(b) b.Text = reply).PerformClick()
-                        Else
-                            buttons.First().PerformClick()
-                        End If
+                        Dim button = If(buttons.FirstOrDefault(Function(b) b.Text = reply), buttons.First())
+                        button.PerformClick()
                         Return
                     Case "DialogForm"
-                        Dim reply As String = replies.Dequeue()
-                        If reply Is Nothing Then
-                            CType(form.CancelButton, Button).PerformClick()
-                        Else
-                            AllControls(form).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = reply
-                            CType(form.AcceptButton, Button).PerformClick()
-                        End If
+                        AllControls(form).OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = replies.Dequeue()
+                        CType(form.AcceptButton, Button).PerformClick()
                         Return
                 End Select
             Next
-            If steps.Count = 0 Then
-            ElseIf steps.Peek()() Then
+            If steps.Count = 0 Then Return
+            If steps.Peek()() Then
                 steps.Dequeue()
                 stepSince = DateTime.Now
             ElseIf DateTime.Now > stepSince.AddSeconds(10) Then
