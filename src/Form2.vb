@@ -5,6 +5,8 @@ Public Class Form2
     Public movie_playing As Integer = 0
     Public form2_close As Boolean = False
     Public wmp_hdc As IntPtr
+    ' wmp_hdc を取り出した Graphics。プレイヤーを閉じるまで HDC を返さないので、フォームが持つ
+    Private wmp_g As Drawing.Graphics
     Public f As New Form3
     Public end_flag As Boolean = False
     Public main_x As Integer
@@ -38,6 +40,7 @@ Public Class Form2
 
     Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         wmp.Ctlcontrols.stop()
+        wmp_g.ReleaseHdc(wmp_hdc)
     End Sub
     Private Sub ClosedForm3(sender As Object, e As FormClosedEventArgs)
         Me.Close()
@@ -55,7 +58,7 @@ Public Class Form2
         ret = Me.Handle
         Dim draw_g As Drawing.Graphics
         draw_g = Drawing.Graphics.FromHwnd(ret)
-        Dim wmp_g As Drawing.Graphics = Me.CreateGraphics()
+        wmp_g = Me.CreateGraphics()
         Me.wmp_hdc = wmp_g.GetHdc()
         If Form1.test Then
             MsgBox(ret)

@@ -1,7 +1,7 @@
 ''' <summary>
 ''' The child process for the jobs that end the process (End): the program's Form1 starts with the
 ''' first argument as its list file, then the job named by the second argument runs. Exit code 3
-''' means the job did not end the process.
+''' means the job did not end the process. The collection job must not end it: it exits 0 after the player closes.
 ''' </summary>
 Friend Module Child
 
@@ -23,6 +23,18 @@ Friend Module Child
                         form.Close()
                     Case "exit"
                         form.終了XToolStripMenuItem.PerformClick()
+                    Case "collect"
+                        ' A collection while the player is open, then 終了; exit code 0 when the process lives through it.
+                        op.Later(Function()
+                                     Dim control = UiOperator.OpenForm(Of BelsaRio.Form3)()
+                                     If control Is Nothing Then Return False
+                                     GC.Collect()
+                                     GC.WaitForPendingFinalizers()
+                                     control.Button4.PerformClick()
+                                     Return True
+                                 End Function)
+                        form.Button6.PerformClick()
+                        Environment.Exit(0)
                 End Select
             End Sub)
         Environment.Exit(3)

@@ -127,6 +127,14 @@ Public Class PlayerTests
     End Sub
 
     <Fact>
+    Public Sub ACollectionWhileThePlayerIsOpenDoesNotEndTheProgram()
+        Dim folder = UiOperator.NewFolder()
+        Dim list = Path.Combine(folder, "list.ixvenex")
+        File.WriteAllLines(list, {Picture(folder, Color.Red)})
+        Assert.Equal(0, UiOperator.RunChild(list, "collect").ExitCode)
+    End Sub
+
+    <Fact>
     Public Sub PlayStartsAtTheSelectionWithThatOption()
         UiOperator.Run(
             Sub(op, form)
