@@ -26,6 +26,12 @@ Public Class Form3
         AddHandler player.FormClosed, AddressOf ClosedForm2
         player.movie_playing = Form1.selectedindex
         movie_change()
+
+        ' Mono の ShowDialog はこのウィンドウを開いた後で他のウィンドウを無効にするので、その後で有効に戻す
+        BeginInvoke(Sub()
+                        Enabled = False
+                        Enabled = True
+                    End Sub)
     End Sub
 
     Private Sub ClosedForm2(sender As Object, e As FormClosedEventArgs)

@@ -1,4 +1,5 @@
 Imports System.Drawing
+Imports System.Reflection
 Imports BelsaRio
 
 ''' <summary>
@@ -72,6 +73,19 @@ Public Class PlayerTests
                 Assert.Null(Player())
                 Assert.Null(Control())
                 Assert.Empty(op.Messages)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TheControlWindowTakesInputWhileThePlayerIsOpen()
+        UiOperator.Run(
+            Sub(op, form)
+                form.ListBox1.Items.Add(Picture(UiOperator.NewFolder(), Color.Red))
+                ' Mono's own record of whether the X window takes input (Control.Enabled does not show it).
+                Dim isEnabled = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("IsEnabled", BindingFlags.NonPublic Or BindingFlags.Static)
+                op.Later(Function() Control() IsNot Nothing AndAlso CBool(isEnabled.Invoke(Nothing, {Control().Handle})))
+                op.Later(Showing("1 / 1", Sub() Control().Button4.PerformClick()))
+                form.Button6.PerformClick()
             End Sub)
     End Sub
 
