@@ -669,12 +669,13 @@ NEXT_ONE_IS:
                             If sfd.ShowDialog() = DialogResult.OK Then
                                 Try
                                     Dim i As Integer
-                                    Dim sw As New System.IO.StreamWriter(sfd.FileName, False, System.Text.Encoding.Default)
-                                    For i = 0 To ListBox1.Items.Count - 1
-                                        sw.WriteLine(movie(i))
-                                    Next i
-                                    sw.Flush()
-                                    sw.Close()
+                                    Using sw As New System.IO.StreamWriter(sfd.FileName, False, System.Text.Encoding.Default)
+                                        For i = 0 To ListBox1.Items.Count - 1
+                                            sw.WriteLine(movie(i))
+                                        Next i
+                                        sw.Flush()
+                                        sw.Close()
+                                    End Using
                                     IXVENEX_FilePath = sfd.FileName
                                     Me.Text = " - IXVENEX Movie Output　" + IXVENEX_FilePath
                                 Catch ex As Exception
@@ -688,12 +689,13 @@ NEXT_ONE_IS:
                             'コンピュータにある場合上書き
                             Try
                                 Dim i As Integer
-                                Dim sw As New System.IO.StreamWriter(IXVENEX_FilePath, False, System.Text.Encoding.Default)
-                                For i = 0 To ListBox1.Items.Count - 1
-                                    sw.WriteLine(movie(i))
-                                Next i
-                                sw.Flush()
-                                sw.Close()
+                                Using sw As New System.IO.StreamWriter(IXVENEX_FilePath, False, System.Text.Encoding.Default)
+                                    For i = 0 To ListBox1.Items.Count - 1
+                                        sw.WriteLine(movie(i))
+                                    Next i
+                                    sw.Flush()
+                                    sw.Close()
+                                End Using
                                 NewData()
                             Catch ex As Exception
                                 Console.WriteLine("ファイルに書込めません:")
@@ -757,19 +759,20 @@ NEXT_ONE_IS:
         If sfd.ShowDialog() = DialogResult.OK Then
             Try
                 Dim i As Integer
-                Dim sw As New System.IO.StreamWriter(sfd.FileName, False, System.Text.Encoding.Default)
+                Using sw As New System.IO.StreamWriter(sfd.FileName, False, System.Text.Encoding.Default)
 
-                For i = 0 To ListBox1.Items.Count - 1
+                    For i = 0 To ListBox1.Items.Count - 1
 
-                    sw.WriteLine(movie(i))
-                Next i
+                        sw.WriteLine(movie(i))
+                    Next i
 
-                IXVENEX_FilePath = sfd.FileName
+                    IXVENEX_FilePath = sfd.FileName
 
-                NewData()
+                    NewData()
 
-                sw.Flush()
-                sw.Close()
+                    sw.Flush()
+                    sw.Close()
+                End Using
             Catch ex As Exception
                 Console.WriteLine("ファイルに書込めません:")
                 Console.WriteLine(ex.Message)
@@ -864,12 +867,13 @@ NEXT_ONE_IS:
             If sfd.ShowDialog() = DialogResult.OK Then
                 Try
                     Dim i As Integer
-                    Dim sw As New System.IO.StreamWriter(sfd.FileName, False, System.Text.Encoding.Default)
-                    For i = 0 To ListBox1.Items.Count - 1
-                        sw.WriteLine(movie(i))
-                    Next i
-                    sw.Flush()
-                    sw.Close()
+                    Using sw As New System.IO.StreamWriter(sfd.FileName, False, System.Text.Encoding.Default)
+                        For i = 0 To ListBox1.Items.Count - 1
+                            sw.WriteLine(movie(i))
+                        Next i
+                        sw.Flush()
+                        sw.Close()
+                    End Using
                     IXVENEX_FilePath = sfd.FileName
                     Me.Text = " - IXVENEX Movie Output　" + IXVENEX_FilePath
                 Catch ex As Exception
@@ -881,12 +885,13 @@ NEXT_ONE_IS:
             'コンピュータにある場合上書き
             Try
                 Dim i As Integer
-                Dim sw As New System.IO.StreamWriter(IXVENEX_FilePath, False, System.Text.Encoding.Default)
-                For i = 0 To ListBox1.Items.Count - 1
-                    sw.WriteLine(movie(i))
-                Next i
-                sw.Flush()
-                sw.Close()
+                Using sw As New System.IO.StreamWriter(IXVENEX_FilePath, False, System.Text.Encoding.Default)
+                    For i = 0 To ListBox1.Items.Count - 1
+                        sw.WriteLine(movie(i))
+                    Next i
+                    sw.Flush()
+                    sw.Close()
+                End Using
                 NewData()
             Catch ex As Exception
                 Console.WriteLine("ファイルに書込めません:")
@@ -966,12 +971,13 @@ NEXT_ONE_IS:
                             If sfd.ShowDialog() = DialogResult.OK Then
                                 Try
                                     Dim i As Integer
-                                    Dim sw As New System.IO.StreamWriter(sfd.FileName, False, System.Text.Encoding.Default)
-                                    For i = 0 To ListBox1.Items.Count - 1
-                                        sw.WriteLine(movie(i))
-                                    Next i
-                                    sw.Flush()
-                                    sw.Close()
+                                    Using sw As New System.IO.StreamWriter(sfd.FileName, False, System.Text.Encoding.Default)
+                                        For i = 0 To ListBox1.Items.Count - 1
+                                            sw.WriteLine(movie(i))
+                                        Next i
+                                        sw.Flush()
+                                        sw.Close()
+                                    End Using
                                     IXVENEX_FilePath = sfd.FileName
                                     Me.Text = " - IXVENEX Movie Output　" + IXVENEX_FilePath
                                 Catch ex As Exception
@@ -987,12 +993,13 @@ NEXT_ONE_IS:
                             'コンピュータにある場合上書き
                             Try
                                 Dim i As Integer
-                                Dim sw As New System.IO.StreamWriter(IXVENEX_FilePath, False, System.Text.Encoding.Default)
-                                For i = 0 To ListBox1.Items.Count - 1
-                                    sw.WriteLine(movie(i))
-                                Next i
-                                sw.Flush()
-                                sw.Close()
+                                Using sw As New System.IO.StreamWriter(IXVENEX_FilePath, False, System.Text.Encoding.Default)
+                                    For i = 0 To ListBox1.Items.Count - 1
+                                        sw.WriteLine(movie(i))
+                                    Next i
+                                    sw.Flush()
+                                    sw.Close()
+                                End Using
                                 NewData()
                             Catch ex As Exception
                                 Console.WriteLine("ファイルに書込めません:")
