@@ -681,6 +681,8 @@ NEXT_ONE_IS:
                                 Catch ex As Exception
                                     Console.WriteLine("ファイルに書込めません:")
                                     Console.WriteLine(ex.Message)
+                                    MsgBox("ファイルに書込めません:" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
+                                    Continue While
                                 End Try
                             Else
                                 Continue While
@@ -700,6 +702,8 @@ NEXT_ONE_IS:
                             Catch ex As Exception
                                 Console.WriteLine("ファイルに書込めません:")
                                 Console.WriteLine(ex.Message)
+                                MsgBox("ファイルに書込めません:" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
+                                Continue While
                             End Try
                         End If
                         End
@@ -766,16 +770,17 @@ NEXT_ONE_IS:
                         sw.WriteLine(movie(i))
                     Next i
 
-                    IXVENEX_FilePath = sfd.FileName
-
-                    NewData()
-
                     sw.Flush()
                     sw.Close()
                 End Using
+
+                IXVENEX_FilePath = sfd.FileName
+
+                NewData()
             Catch ex As Exception
                 Console.WriteLine("ファイルに書込めません:")
                 Console.WriteLine(ex.Message)
+                MsgBox("ファイルに書込めません:" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             End Try
         End If
 
@@ -879,6 +884,7 @@ NEXT_ONE_IS:
                 Catch ex As Exception
                     Console.WriteLine("ファイルに書込めません:")
                     Console.WriteLine(ex.Message)
+                    MsgBox("ファイルに書込めません:" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
                 End Try
             End If
         Else
@@ -896,6 +902,7 @@ NEXT_ONE_IS:
             Catch ex As Exception
                 Console.WriteLine("ファイルに書込めません:")
                 Console.WriteLine(ex.Message)
+                MsgBox("ファイルに書込めません:" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
             End Try
         End If
 
@@ -983,6 +990,8 @@ NEXT_ONE_IS:
                                 Catch ex As Exception
                                     Console.WriteLine("ファイルに書込めません:")
                                     Console.WriteLine(ex.Message)
+                                    MsgBox("ファイルに書込めません:" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
+                                    Continue While
                                 End Try
                             Else
                                 ' Cancelling the save dialog shows the save prompt again rather
@@ -1004,6 +1013,8 @@ NEXT_ONE_IS:
                             Catch ex As Exception
                                 Console.WriteLine("ファイルに書込めません:")
                                 Console.WriteLine(ex.Message)
+                                MsgBox("ファイルに書込めません:" & vbCrLf & ex.Message, MsgBoxStyle.Critical)
+                                Continue While
                             End Try
                         End If
                     ' No discards the changes and ends the process immediately.

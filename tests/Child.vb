@@ -23,6 +23,15 @@ Friend Module Child
                         form.Close()
                     Case "exit"
                         form.終了XToolStripMenuItem.PerformClick()
+                    Case "exit-unwritable"
+                        ' A change, then the list's folder is gone: Yes, the error, then Cancel; the messages are printed.
+                        form.ListBox1.SelectedIndex = 0
+                        form.Button2.PerformClick()
+                        Directory.Delete(Path.GetDirectoryName(args(0)), True)
+                        op.Answer("Yes", "OK", "Cancel")
+                        form.終了XToolStripMenuItem.PerformClick()
+                        Console.OutputEncoding = New Text.UTF8Encoding(False)
+                        op.Messages.ForEach(AddressOf Console.WriteLine)
                     Case "collect"
                         ' A collection while the player is open, then 終了; exit code 0 when the process lives through it.
                         op.Later(Function()

@@ -181,6 +181,12 @@ Public Class ControlPanelTests
         UiOperator.Run(
             Sub(op, form)
                 Dim list = OpenAndChange(op, form)
+                ' The list's folder is gone: the error shows and the list stays unsaved.
+                Directory.Move(Path.GetDirectoryName(list), Path.GetDirectoryName(list) & "-moved")
+                form.ToolStripMenuItem2.PerformClick()
+                Assert.StartsWith("ファイルに書込めません:", Assert.Single(op.Messages))
+                Assert.True(form.Editing)
+                Directory.Move(Path.GetDirectoryName(list) & "-moved", Path.GetDirectoryName(list))
                 form.ToolStripMenuItem2.PerformClick()
                 Assert.Equal({"C:\a.mp4", "C:\b.mp4"}, File.ReadAllLines(list, Text.Encoding.Default))
                 Assert.Equal(list & TITLE, form.Text)
@@ -202,6 +208,11 @@ Public Class ControlPanelTests
             Sub(op, form)
                 form.ListBox1.Items.AddRange({"C:\a.mp4", "C:\b.png"})
                 form.NowEditing()
+                ' A folder that is gone: the error shows, and the list stays unsaved.
+                op.Answer(Path.Combine(UiOperator.NewFolder(), "gone", "as.ixvenex"))
+                form.名前をつけて保存ToolStripMenuItem.PerformClick()
+                Assert.StartsWith("ファイルに書込めません:", Assert.Single(op.Messages))
+                Assert.True(form.Editing)
                 Dim named = Path.Combine(UiOperator.NewFolder(), "as.ixvenex")
                 op.Answer(named)
                 form.名前をつけて保存ToolStripMenuItem.PerformClick()
@@ -220,6 +231,14 @@ Public Class ControlPanelTests
                 form.Close()
                 Assert.True(form.Visible)
                 Assert.Equal({"送出リスト.ixvenexへの変更を保存しますか？"}, op.Messages)
+                ' The list's folder is gone: Yes shows the error and asks again, and Cancel stays.
+                Directory.Move(Path.GetDirectoryName(list), Path.GetDirectoryName(list) & "-moved")
+                op.Answer("Yes", "OK", "Cancel")
+                form.Close()
+                Assert.True(form.Visible)
+                Assert.StartsWith("ファイルに書込めません:", op.Messages(2))
+                Assert.Equal(4, op.Messages.Count)
+                Directory.Move(Path.GetDirectoryName(list) & "-moved", Path.GetDirectoryName(list))
                 op.Answer("Yes")
                 form.Close()
                 Assert.Equal({"C:\a.mp4", "C:\b.mp4"}, File.ReadAllLines(list, Text.Encoding.Default))
@@ -237,6 +256,13 @@ Public Class ControlPanelTests
     <Fact>
     Public Sub ExitEndsTheProgramWhenNothingChanged()
         Assert.Equal(0, UiOperator.RunChild(NewList("C:\a.mp4"), "exit").ExitCode)
+    End Sub
+
+    <Fact>
+    Public Sub ExitWithChangesThatCanNotBeSavedShowsTheErrorAndStaysOnCancel()
+        Dim child = UiOperator.RunChild(NewList("C:\a.mp4", "C:\b.mp4"), "exit-unwritable")
+        Assert.Equal(3, child.ExitCode)
+        Assert.Contains("ファイルに書込めません:", child.Lines)
     End Sub
 
     <Fact>
