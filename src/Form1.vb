@@ -147,27 +147,32 @@ Public Class Form1
         'ダイアログを表示する
         If ofd.ShowDialog() = DialogResult.OK Then
             'OKボタンがクリックされたとき、
-            If ListBox1.SelectedIndex <> -1 Then
-                '選択されている場合
+            For Each fname As String In ofd.FileNames
+                If ListBox1.Items.Count = MAX_MOVIE Then
+                    MsgBox("読み込める動画は" & MAX_MOVIE & "個までです。", MsgBoxStyle.Critical)
+                    Exit For
+                End If
+                If ListBox1.SelectedIndex <> -1 Then
+                    '選択されている場合
 
-                Dim i As Integer
-                ' i is taken before Insert, so the new item's position is known as i + 1 after the
-                ' list changes.
-                i = ListBox1.SelectedIndex '選択されている場所を記録＝(選択位置記録、変数)
-                ' 選択されているとき、選択位置の次に追加する
-                ListBox1.Items.Insert(ListBox1.SelectedIndex + 1, ofd.FileName.ToString()) '選択されている場所の次に追加
-                ListBox1.SetSelected(i + 1, True) '追加されたファイルを選択状態に
-            Else
-                ' 選択されていない場合は末尾に追加する
-                ListBox1.Items.Add(ofd.FileName.ToString())
-                ListBox1.SetSelected(ListBox1.Items.Count - 1, True)
-            End If
+                    Dim i As Integer
+                    ' i is taken before Insert, so the new item's position is known as i + 1 after the
+                    ' list changes.
+                    i = ListBox1.SelectedIndex '選択されている場所を記録＝(選択位置記録、変数)
+                    ' 選択されているとき、選択位置の次に追加する
+                    ListBox1.Items.Insert(ListBox1.SelectedIndex + 1, fname) '選択されている場所の次に追加
+                    ListBox1.SetSelected(i + 1, True) '追加されたファイルを選択状態に
+                Else
+                    ' 選択されていない場合は末尾に追加する
+                    ListBox1.Items.Add(fname)
+                    ListBox1.SetSelected(ListBox1.Items.Count - 1, True)
+                End If
+            Next
 
+            NowEditing()
         End If
         '後処理
         ofd.Dispose()
-
-        NowEditing()
 
     End Sub
 

@@ -39,31 +39,44 @@ Public Class ControlPanelTests
         Assert.Equal({list & TITLE, "C:\動画\1.mp4", "C:\画像\2.png"}, child.Lines)
     End Sub
 
+    ' Two new empty media files, and the add dialog's reply that picks both.
+    Private Shared Function TwoMedia() As (Paths As String(), Reply As String)
+        Dim folder = UiOperator.NewFolder()
+        Dim paths = {Path.Combine(folder, "b.mp4"), Path.Combine(folder, "b2.png")}
+        Array.ForEach(paths, Sub(p) File.WriteAllText(p, ""))
+        Return (paths, """" & String.Join(""" """, paths) & """")
+    End Function
+
     <Fact>
-    Public Sub AddInsertsAfterTheSelection()
+    Public Sub AddInsertsTheChosenFilesAfterTheSelection()
         UiOperator.Run(
             Sub(op, form)
                 form.ListBox1.Items.AddRange({"a.mp4", "c.mp4"})
                 form.ListBox1.SelectedIndex = 0
-                Dim media = Path.Combine(UiOperator.NewFolder(), "b.mp4")
-                File.WriteAllText(media, "")
-                op.Answer(media)
+                Dim media = TwoMedia()
+                op.Answer(media.Reply)
                 form.Button1.PerformClick()
-                Assert.Equal({"a.mp4", media, "c.mp4"}, Items(form))
-                Assert.Equal(1, form.ListBox1.SelectedIndex)
+                Assert.Equal({"a.mp4", media.Paths(0), media.Paths(1), "c.mp4"}, Items(form))
+                Assert.Equal(2, form.ListBox1.SelectedIndex)
                 Assert.True(form.Editing)
                 Assert.EndsWith("*" & TITLE, form.Text)
             End Sub)
     End Sub
 
     <Fact>
-    Public Sub AddRefusesPastTheLimitWithoutAsking()
+    Public Sub AddRefusesPastTheLimit()
         UiOperator.Run(
             Sub(op, form)
                 form.ListBox1.Items.AddRange(Enumerable.Range(1, BelsaRio.Form1.MAX_MOVIE).Select(Function(i) CObj(i & ".mp4")).ToArray())
                 form.Button1.PerformClick()
                 Assert.Equal({"読み込める動画は1024個までです。"}, op.Messages)
                 Assert.Equal(1024, form.ListBox1.Items.Count)
+                ' Room for one of the two chosen files: the first is added, then the same notice.
+                form.ListBox1.Items.RemoveAt(0)
+                op.Answer(TwoMedia().Reply)
+                form.Button1.PerformClick()
+                Assert.Equal(2, op.Messages.Count)
+                Assert.EndsWith("b.mp4", form.ListBox1.Items(1023))
             End Sub)
     End Sub
 
