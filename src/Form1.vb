@@ -186,11 +186,12 @@ Public Class Form1
             MsgBox("項目を選択して下さい。", MsgBoxStyle.Exclamation)
         Else
             ListBox1.Items.RemoveAt(ListBox1.SelectedIndex) '選択されていれば削除
+            NowEditing()
         End If
 
 
-        ' With nothing selected (i = -1) or an emptied list, SetSelected gets -1 and throws. The
-        ' Catch then ends the handler without calling NowEditing.
+        ' With nothing selected (i = -1) or an emptied list, SetSelected gets -1 and throws, and
+        ' the Catch ends the handler.
         Try
             ' i is the removed position. If it was the last item, the new count equals i, so the
             ' new last item is selected; otherwise the item that moved up into i is. Example: with
@@ -203,7 +204,6 @@ Public Class Form1
             Else
                 ListBox1.SetSelected(i, True)
             End If
-            NowEditing()
 
         Catch ex As Exception
             Exit Try
