@@ -885,7 +885,7 @@ NEXT_ONE_IS:
                         sw.Close()
                     End Using
                     IXVENEX_FilePath = sfd.FileName
-                    Me.Text = " - IXVENEX Movie Output　" + IXVENEX_FilePath
+                    NewData()
                 Catch ex As Exception
                     Console.WriteLine("ファイルに書込めません:")
                     Console.WriteLine(ex.Message)
