@@ -99,15 +99,16 @@ Public Class Form1
                     Array.Clear(movie, 0, movie.Length)
 
                     ' ファイル読み込み
-                    Dim sr As StreamReader = New StreamReader(IXVENEX_FilePath, System.Text.Encoding.GetEncoding("shift_jis"))
-                    ' This start path reads the list as Shift_JIS. The Open menu, drag-drop and
-                    ' all saves use Encoding.Default.
+                    Dim sr As StreamReader = New StreamReader(IXVENEX_FilePath, System.Text.Encoding.Default)
+                    ' Like the Open menu, drag-drop and all saves, this start path uses
+                    ' Encoding.Default.
                     While (sr.Peek() > (-1))
                         ListBox1.Items.Add(sr.ReadLine())
                     End While
                     sr.Close()
                 Catch ex As Exception
-                    ' An unreadable file leaves the list empty; the read error is not reported.
+                    ' An unreadable file leaves the list empty, and the read error is shown.
+                    MsgBox(ex.Message, MsgBoxStyle.Critical)
                     Exit Try
                 End Try
             End If

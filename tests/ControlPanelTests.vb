@@ -31,9 +31,8 @@ Public Class ControlPanelTests
     End Sub
 
     <Fact>
-    Public Sub StartReadsTheListFileOfTheFirstArgumentAsShiftJis()
-        Dim list = Path.Combine(UiOperator.NewFolder(), "送出リスト.ixvenex")
-        File.WriteAllLines(list, {"C:\動画\1.mp4", "C:\画像\2.png"}, Text.Encoding.GetEncoding("shift_jis"))
+    Public Sub StartReadsTheListFileOfTheFirstArgumentInTheEncodingThatSavesIt()
+        Dim list = NewList("C:\動画\1.mp4", "C:\画像\2.png")
         Dim child = UiOperator.RunChild(list, "start")
         Assert.Equal(0, child.ExitCode)
         Assert.Equal({list & TITLE, "C:\動画\1.mp4", "C:\画像\2.png"}, child.Lines)

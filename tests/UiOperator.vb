@@ -28,6 +28,8 @@ Friend Class UiOperator
                 Try
                     form.Show()
                     Application.DoEvents()
+                    ' The test host's own first argument reached Form1_Load as a list file: its read error is not the test's.
+                    op.Messages.Clear()
                     test(op, form)
                 Catch ex As Exception
                     If op.failure Is Nothing Then op.failure = ex
