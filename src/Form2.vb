@@ -41,6 +41,7 @@ Public Class Form2
     Private Sub Form2_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         wmp.Ctlcontrols.stop()
         wmp_g.ReleaseHdc(wmp_hdc)
+        wmp_g.Dispose()
     End Sub
     Private Sub ClosedForm3(sender As Object, e As FormClosedEventArgs)
         Me.Close()
