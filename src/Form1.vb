@@ -317,7 +317,7 @@ Public Class Form1
     ''' </summary>
     ''' <seealso cref="Form1.get_listbox"/>
     Public Function play_wmp()
-        Dim ret As Long
+        Dim ret As MsgBoxResult
 
         ' An empty list returns 0, so the caller shows no startup failure, only this notice.
         If ListBox1.Items.Count = 0 Then
@@ -340,11 +340,9 @@ Public Class Form1
             MsgBox("送出事故を防ぐため、以下の点を確認して下さい。" & vbCrLf & "（１）スクリーンセーバーはオフにしてください。" & vbCrLf & "（２）電源コードが接続されているか確認して下さい。また、万が一に備え、充電は充分しておいてください。" & vbCrLf & "（３）プロジェクターへの接続方法が「複製」ではなく「拡張」になっていることを確認して下さい。Windowsキーを押しながらPボタンで変更できます。「拡張」になっていなければ、ソフトを再起動してください。" + vbCrLf + "（４)ウィルス検出ソフト等の常駐ソフトはオフにしてください。また、Windows、JAVA、Adobeの自動更新等も可能であればオフにしてください。" + vbCrLf + "（５）ネットワークに接続しているとLINE、Skype、更新等通知が来る可能性があります。ネットワークは切断してください。" + vbCrLf + "（６）次の機能はすべてオフにしてください。「自動的に画面を暗くする」「自動的に画面を切る」「自動的にスリープ」「自動的にシャットダウン」「画面を閉じたらスリープ、シャットダウン」「電源ボタンを押したらスリープ、シャットダウン」" + vbCrLf + "（７）再生デバイスがHDMIやV-4EXになっていると再生されません。右下のスピーカーのアイコンを右クリックし、「スピーカー」を規定のデバイスにしてください。", MsgBoxStyle.Information)
 
             While True
-                ' AbortRetryIgnore (2) Or OkCancel (1) gives 3, which is YesNoCancel, so the box
-                ' shows Yes, No and Cancel as the text describes. No plays the sound check again,
-                ' Yes goes on to play, and Cancel returns 0 so the caller shows no failure
-                ' message.
-                ret = MsgBox("システム音のミュート確認です。" + vbCrLf + "今、効果音が鳴った場合、システム音がミュートになっていません。" + vbCrLf + "再生中にシステム音が意図せず鳴ってしまう可能性があります。" + vbCrLf + "このまま再生を続ける場合「はい」を、もう一度システム音を鳴らして確認する場合は「いいえ」を、再生を中断する場合は「キャンセル」を押して下さい。", (MsgBoxStyle.AbortRetryIgnore Or MsgBoxStyle.OkCancel Or MsgBoxStyle.Information))
+                ' No plays the sound check again, Yes goes on to play, and Cancel returns 0 so the
+                ' caller shows no failure message.
+                ret = MsgBox("システム音のミュート確認です。" + vbCrLf + "今、効果音が鳴った場合、システム音がミュートになっていません。" + vbCrLf + "再生中にシステム音が意図せず鳴ってしまう可能性があります。" + vbCrLf + "このまま再生を続ける場合「はい」を、もう一度システム音を鳴らして確認する場合は「いいえ」を、再生を中断する場合は「キャンセル」を押して下さい。", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Information)
                 Select Case ret
                     Case MsgBoxResult.Cancel
                         MsgBox("再生を中断しました。", MsgBoxStyle.Information)
@@ -399,7 +397,7 @@ Public Class Form1
 
                 If FILE_AVIABLE = False Then
                     ' 　再生不能か表示
-                    Dim ret As Long = MsgBox("リスト番号（" & i + 1 & "）：" + movie(i) + "は対応していない可能性があります。無視して続行しますか？", MsgBoxStyle.YesNo)
+                    Dim ret As MsgBoxResult = MsgBox("リスト番号（" & i + 1 & "）：" + movie(i) + "は対応していない可能性があります。無視して続行しますか？", MsgBoxStyle.YesNo)
                     Select Case ret
                         Case MsgBoxResult.Yes
                             GoTo NEXT_ONE_IS
@@ -424,7 +422,7 @@ NEXT_ONE_IS:
     ''' モニタ情報を収集し、解像度をセットする関数
     ''' </summary>
     Public Function check_dpi()
-        Dim ret As Long
+        Dim ret As MsgBoxResult
         Dim myProcess As System.Diagnostics.Process
 
         ' The loop repeats only after the No answer and the switcher. Every other path leaves at
@@ -508,13 +506,11 @@ NEXT_ONE_IS:
     ' 新規作成
     Private Sub 新規作成NToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 新規作成NToolStripMenuItem.Click
 
-        Dim ret As Long
+        Dim ret As MsgBoxResult
         Dim p As Process = Nothing
 
         If Editing = True Then
-            ' 48 Or 4 Or 32 Or 256. Question's bit is already part of Exclamation, so this is
-            ' Yes/No with the Exclamation icon and No as the default button.
-            ret = MsgBox("保存していないデータは削除されます。よろしいですか？", vbExclamation Or vbYesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2)
+            ret = MsgBox("保存していないデータは削除されます。よろしいですか？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2)
         Else
             ret = MsgBoxResult.Yes
         End If
@@ -556,10 +552,10 @@ NEXT_ONE_IS:
 
     ' 開く
     Private Sub 開くToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 開くToolStripMenuItem.Click
-        Dim ret As Long
+        Dim ret As MsgBoxResult
 
         If Editing = True Then
-            ret = MsgBox("保存していないデータは削除されます。よろしいですか？", vbExclamation Or vbYesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2)
+            ret = MsgBox("保存していないデータは削除されます。よろしいですか？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2)
         Else
             ret = MsgBoxResult.Yes
         End If
@@ -635,7 +631,7 @@ NEXT_ONE_IS:
 
     '終了処理
     Private Sub 終了XToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 終了XToolStripMenuItem.Click
-        Dim ret As Long
+        Dim ret As MsgBoxResult
         Dim TitleString As String
 
         ' An unsaved list has an empty path, so the prompt uses a fixed name instead of a file
@@ -648,9 +644,7 @@ NEXT_ONE_IS:
 
         If Editing = True Then
             While (True)
-                ' Same sum as in Form1_Closing: 51, which gives Yes/No/Cancel buttons and the
-                ' Exclamation icon value 48.
-                ret = MsgBox(TitleString + "への変更を保存しますか？", (MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.Critical))
+                ret = MsgBox(TitleString + "への変更を保存しますか？", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Exclamation)
                 Select Case ret
                     Case MsgBoxResult.Yes
                         Call get_listbox()
@@ -946,7 +940,7 @@ NEXT_ONE_IS:
     ' 閉じる前の質問
     Private Sub Form1_Closing(sender As System.Object, e As CancelEventArgs) Handles MyBase.Closing
 
-        Dim ret As Long
+        Dim ret As MsgBoxResult
         Dim TitleString As String
 
         If IXVENEX_FilePath = "" Then
@@ -958,10 +952,7 @@ NEXT_ONE_IS:
         ' closing goes ahead.
         If Editing = True Then
             While (True)
-                ' The style adds up to 51: YesNoCancel (3) plus Question (32) plus Critical (16).
-                ' The two icon values together equal Exclamation (48), so an exclamation icon is
-                ' shown.
-                ret = MsgBox(TitleString + "への変更を保存しますか？", (MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.OkCancel + MsgBoxStyle.Question + MsgBoxStyle.Critical))
+                ret = MsgBox(TitleString + "への変更を保存しますか？", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Exclamation)
                 Select Case ret
                     Case MsgBoxResult.Yes
                         Call get_listbox()
@@ -1064,10 +1055,10 @@ NEXT_ONE_IS:
     'フォームにドロップされたとき、リストファイルを開く
     Private Sub Form1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles MyBase.DragDrop
 
-        Dim ret As Long
+        Dim ret As MsgBoxResult
 
         If Editing = True Then
-            ret = MsgBox("保存していないデータは削除されます。よろしいですか？", vbExclamation Or vbYesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2)
+            ret = MsgBox("保存していないデータは削除されます。よろしいですか？", MsgBoxStyle.Exclamation Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2)
         Else
             ret = MsgBoxResult.Yes
         End If

@@ -151,12 +151,12 @@ Public Class Form2
 
             ケーブル抜けチェック.Enabled = False
             wmp.Ctlcontrols.pause()
-            Dim result As Long
+            Dim result As MsgBoxResult
             ' DefaultButton2 makes Cancel the default, so pressing Enter on a duplicate box does
             ' not start a second recovery.
             result = MsgBox("ケーブルが抜けました。刺し直したらＯＫを押してください。" & vbNewLine & "※まれに信号が間に合わず、このメッセージが複数表示される場合があります。その場合は一つだけＯＫを押し、他はキャンセルを押して下さい。", MsgBoxStyle.Critical + MsgBoxStyle.OkCancel + MsgBoxStyle.DefaultButton2)
-            ' 1 is the OK result; Cancel only re-enables the check and leaves playback paused.
-            If result = 1 Then
+            ' Cancel only re-enables the check and leaves playback paused.
+            If result = MsgBoxResult.Ok Then
                 If re_cal_dpi() = -1 Then
                     'エラーが発生する
                     MsgBox("ご迷惑をお掛けしています。エラーが発生しました。正しく再生されない場合はソフトを再起動して下さい。")
