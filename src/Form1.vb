@@ -79,8 +79,8 @@ Public Class Form1
         Me.AllowDrop = True
 
         '最大化系ボタンを無効にする
-        Me.MaximizeBox = (Not Me.MaximizeBox)
-        Me.MinimizeBox = (Not Me.MinimizeBox)
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
 
         ' 関連付けプログラムによりパラメータ指定された場合の処理
         Try
@@ -598,8 +598,7 @@ NEXT_ONE_IS:
                     End If
 
                     ' ファイル読み込み
-                    Dim sr As StreamReader = New StreamReader(ofd.FileName.ToString, System.Text.Encoding.Default)
-                    Dim line As String = String.Empty
+                    Dim sr As StreamReader = New StreamReader(ofd.FileName, System.Text.Encoding.Default)
                     ' One entry per line until end of file; blank lines become empty entries.
                     Do While sr.Peek() >= 0
                         ListBox1.Items.Add(sr.ReadLine)
@@ -1072,17 +1071,16 @@ NEXT_ONE_IS:
 
                 ' Only the first dropped path is opened, and only if it is an existing file. A
                 ' dropped folder fails File.Exists and nothing changes.
-                If System.IO.File.Exists(filename(0).ToString()) Then
+                If System.IO.File.Exists(filename(0)) Then
 
-                    IXVENEX_FilePath = filename(0).ToString()
+                    IXVENEX_FilePath = filename(0)
                     NewData()
                     ListBox1.Items.Clear()
                     ' ListBox配列に入ってるデータクリア
                     Array.Clear(movie, 0, movie.Length)
 
                     ' ファイル読み込み
-                    Dim sr As StreamReader = New StreamReader(filename(0).ToString(), System.Text.Encoding.Default)
-                    Dim line As String = String.Empty
+                    Dim sr As StreamReader = New StreamReader(filename(0), System.Text.Encoding.Default)
                     Do While sr.Peek() >= 0
 
                         ListBox1.Items.Add(sr.ReadLine)

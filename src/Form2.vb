@@ -55,14 +55,13 @@ Public Class Form2
             '接続されていない
         End If
 
-        Dim ret As IntPtr = Nothing
-        ret = Me.Handle
+        Dim hwnd As IntPtr = Me.Handle
         Dim draw_g As Drawing.Graphics
-        draw_g = Drawing.Graphics.FromHwnd(ret)
+        draw_g = Drawing.Graphics.FromHwnd(hwnd)
         wmp_g = Me.CreateGraphics()
         Me.wmp_hdc = wmp_g.GetHdc()
         If Form1.test Then
-            MsgBox(ret)
+            MsgBox(hwnd)
             MsgBox(Me.wmp_hdc)
         End If
         StartPosition = FormStartPosition.Manual
@@ -233,7 +232,7 @@ Public Class Form2
     ''' </summary>
     Public Function movie_set()
         Try
-            If PictureBox1.Image Is Nothing = False Then
+            If PictureBox1.Image IsNot Nothing Then
                 ' The previous image is disposed first, because Image.FromFile keeps its file
                 ' open.
                 PictureBox1.Image.Dispose()
@@ -259,7 +258,7 @@ Public Class Form2
             ismovie = False
             ' The video is stopped so its sound does not continue behind the still image.
             wmp.Ctlcontrols.stop()
-            PictureBox1.Image() = Image.FromFile(Form1.movie((movie_playing)))
+            PictureBox1.Image = Image.FromFile(Form1.movie(movie_playing))
             If wmp.Visible Then
                 wmp.Visible = False
             End If
@@ -272,7 +271,7 @@ Public Class Form2
 
 movie:
             ismovie = True
-            wmp.URL = Form1.movie((movie_playing))
+            wmp.URL = Form1.movie(movie_playing)
 
             If Not wmp.Visible Then
                 wmp.Visible = True

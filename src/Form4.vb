@@ -6,7 +6,7 @@ Public Class Form4
 
 
     Private Sub Form4_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Needs a Form3 owner; sits 300 px right, 10 below its bottom.
-        Me.Location = New Point(CType(Me.Owner, Form3).Location.X + 300, CType(Me.Owner, Form3).Location.Y + CType(Me.Owner, Form3).Height + 10)
+        ' Sits under its owner, the control window: 300 px right, 10 below its bottom.
+        Me.Location = New Point(Me.Owner.Location.X + 300, Me.Owner.Location.Y + Me.Owner.Height + 10)
     End Sub
 End Class

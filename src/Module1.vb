@@ -5,9 +5,8 @@ Module Module1
     Public Sub Main()
 
 
-        Dim str As String = String.Format("メジャー バージョン : {0}, マイナー バージョン : {1}", _
-                                            OSver.Major, OSver.Minor)
-        Console.WriteLine(str)
+        Console.WriteLine(String.Format("メジャー バージョン : {0}, マイナー バージョン : {1}", _
+                                        OSver.Major, OSver.Minor))
         ' Waits for Enter so the console window stays open after printing.
         Console.ReadLine()
     End Sub
