@@ -1096,9 +1096,9 @@ NEXT_ONE_IS:
 
 
     Private Sub ListBox1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListBox1.DragDrop
-        ' DragEventArgs X and Y are screen coordinates; GetIndexFromFormPoint maps them into the
+        ' DragEventArgs X and Y are screen coordinates; GetIndexFromScreenPoint maps them into the
         ' list's client area.
-        Dim index As Integer = GetIndexFromFormPoint(e.X, e.Y)
+        Dim index As Integer = GetIndexFromScreenPoint(e.X, e.Y)
         'listboxの一番最後にドラッグアンドドロップされた場合
         If index = -1 Then
             ' IndexFromPoint gives -1 below the last entry, so the file is appended. Only the
@@ -1115,12 +1115,12 @@ NEXT_ONE_IS:
     End Sub
 
 
-    Private Function GetIndexFromFormPoint(ByVal X As Integer, ByVal Y As Integer) As Integer
-        Dim LeftupperExtendedCorner As System.Drawing.Point
+    Private Function GetIndexFromScreenPoint(ByVal X As Integer, ByVal Y As Integer) As Integer
+        Dim clientPoint As System.Drawing.Point
         'スクリーン上の位置をリストボックス内の位置へと変換する
-        LeftupperExtendedCorner = ListBox1.PointToClient(New System.Drawing.Point(X, Y))
+        clientPoint = ListBox1.PointToClient(New System.Drawing.Point(X, Y))
         ' Returns ListBox.NoMatches (-1) when the point is not over an entry.
-        GetIndexFromFormPoint = ListBox1.IndexFromPoint(LeftupperExtendedCorner.X, LeftupperExtendedCorner.Y)
+        GetIndexFromScreenPoint = ListBox1.IndexFromPoint(clientPoint.X, clientPoint.Y)
     End Function
 
     Private Sub GroupBox1_Enter(sender As System.Object, e As System.EventArgs) Handles GroupBox1.Enter

@@ -7,7 +7,7 @@ Public Class Form2
     Public wmp_hdc As IntPtr
     ' wmp_hdc を取り出した Graphics。プレイヤーを閉じるまで HDC を返さないので、フォームが持つ
     Private wmp_g As Drawing.Graphics
-    Public f As New Form3
+    Public control_window As New Form3
     Public end_flag As Boolean = False
     Public main_x As Integer
     Public main_y As Integer
@@ -111,8 +111,8 @@ Public Class Form2
         Timer1.Interval = 5
 
         ' Closing Form3 also closes this form.
-        AddHandler f.FormClosed, AddressOf Me.ClosedForm3
-        f.Show(Me)
+        AddHandler control_window.FormClosed, AddressOf Me.ClosedForm3
+        control_window.Show(Me)
         ' Border removal and maximizing come after Location is set, so the form maximizes on the
         ' display that holds that point.
         FormBorderStyle = Windows.Forms.FormBorderStyle.None

@@ -1,6 +1,6 @@
 Public Class Form3
     ''' <summary>
-    ''' The player that shows this window with f.Show(Me).
+    ''' The player that shows this window with control_window.Show(Me).
     ''' </summary>
     Private ReadOnly Property player As Form2
         Get
