@@ -625,7 +625,7 @@ NEXT_ONE_IS:
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
-        MsgBox("IXVENEX Movie Output について：" & vbCrLf & "(C) Hanako Sato, 2013-2014" & vbCrLf & "Version:1.11.0")
+        MsgBox("IXVENEX Movie Output について：" & vbCrLf & "(C) Hanako Sato, 2013-2014" & vbCrLf & "Version:" & APPLICATION_VERSION)
     End Sub
 
     '終了処理
@@ -676,7 +676,7 @@ NEXT_ONE_IS:
                                         sw.Close()
                                     End Using
                                     IXVENEX_FilePath = sfd.FileName
-                                    Me.Text = " - IXVENEX Movie Output　" + IXVENEX_FilePath
+                                    Me.Text = APPLICATION_TITLE + "　" + IXVENEX_FilePath
                                 Catch ex As Exception
                                     Console.WriteLine("ファイルに書込めません:")
                                     Console.WriteLine(ex.Message)
@@ -913,7 +913,7 @@ NEXT_ONE_IS:
 
             ' Example: with D:\list.ixvenex open, the title becomes "D:\list.ixvenex* - IXVENEX Movie
             ' Output"; the asterisk marks unsaved changes.
-            Me.Text = IXVENEX_FilePath + "* - IXVENEX Movie Output"
+            Me.Text = IXVENEX_FilePath + "*" + APPLICATION_TITLE
             Editing = True   ' 編集中
             Return 0
         Catch ex As Exception
@@ -982,7 +982,7 @@ NEXT_ONE_IS:
                                         sw.Close()
                                     End Using
                                     IXVENEX_FilePath = sfd.FileName
-                                    Me.Text = " - IXVENEX Movie Output　" + IXVENEX_FilePath
+                                    Me.Text = APPLICATION_TITLE + "　" + IXVENEX_FilePath
                                 Catch ex As Exception
                                     Console.WriteLine("ファイルに書込めません:")
                                     Console.WriteLine(ex.Message)
