@@ -17,7 +17,7 @@ Public Class Form1
     Public Const MAX_MOVIE As Integer = 1024
 
     ''' <summary>
-    ''' コントロールパネルで表示するアプリケーション名
+    ''' About に表示するバージョン
     ''' </summary>
     Public Const APPLICATION_VERSION As String = "1.11.0"
     ''' <summary>
